@@ -25,7 +25,7 @@ Module Module1
             ' paint messages are handled until the process ends.
             frmMain.lblOperatingSys.Refresh()
             Dim prg1 As String = "PNPUTIL -a"
-            Dim arg1 As String = "%windir%\syswow64\ralredor_cdc.inf"
+            Dim arg1 As String = "%windir%\" & If(SysIs64Bit, "syswow64", "system32") & "\ralredor_cdc.inf"
             ' UserKey is False, so /C is used and cmd closes when the command ends. With /K the
             ' window would stay open, and WaitForExit would not return until the user closed it.
             info.Arguments = " " & If(UserKey = True, "/K", "/C") & " " & prg1 & " " & arg1 & Parameters
@@ -37,7 +37,7 @@ Module Module1
             frmMain.lblOperatingSys.Text = "Installing Ralredor CDC driver." & vbCrLf & wait
             frmMain.lblOperatingSys.Refresh()
             Dim prg2 = "PNPUTIL -a"
-            Dim arg2 = "%windir%\syswow64\ralredor_cdc.inf"
+            Dim arg2 = "%windir%\" & If(SysIs64Bit, "syswow64", "system32") & "\ralredor_cdc.inf"
             info.Arguments = " " & If(UserKey = True, "/K", "/C") & " " & prg2 & " " & arg2 & Parameters
             cmdPrompt.StartInfo = info
             cmdPrompt.Start()
@@ -94,7 +94,11 @@ Module Module1
 
         'Things to setup once done running the install process
         frmMain.UseWaitCursor = False
-        MsgBox("Finished", vbOKOnly)
+        If cmdPrompt.ExitCode = 0 Then
+            MsgBox("Finished", vbOKOnly)
+        Else
+            MsgBox("The install failed with exit code " & cmdPrompt.ExitCode & ".", MsgBoxStyle.Critical, "No Driver Installed")
+        End If
         End
     End Sub
 
