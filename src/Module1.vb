@@ -7,7 +7,6 @@ Module Module1
         ' reads 6.1, while "10.0.19041" gives 10. Every branch below tests this number.
         Dim ver As Double = Val(Mid(operatingsys, InStr(operatingsys, "NT") + 3, 4))
         Dim SysIs64Bit As Boolean = Environment.Is64BitOperatingSystem
-        Dim OSIs64StringBoolean As String = SysIs64Bit.ToString
         Dim wait = "Please wait until it’s finished."
         Dim UserKey As Boolean = False
         Dim Parameters As String = ""
@@ -47,7 +46,7 @@ Module Module1
             frmMain.lblOperatingSys.Text = "Installing Ralredor CDC driver on Windows 7." & vbCrLf & wait
             frmMain.lblOperatingSys.Refresh()
             Dim prg3, arg3 As String
-            If OSIs64StringBoolean = True Then
+            If SysIs64Bit Then
                 prg3 = "PNPUTIL.exe -a"
                 arg3 = "%windir%\syswow64\ralredor_cdc.inf"
             Else
